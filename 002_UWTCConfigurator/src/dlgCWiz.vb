@@ -5,6 +5,7 @@ Public Class dlgCWiz
     Public ProcStep As Integer
     Public ForwardStep As Boolean
     Public ConnectorType As Integer
+    Public TimeOut As Boolean
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
@@ -54,7 +55,6 @@ Public Class dlgCWiz
         sp.ReadBufferSize = 4096
         sp.RtsEnable = False
         sp.DtrEnable = False
-        sp.DiscardNull = False
         sp.Handshake = IO.Ports.Handshake.None
         sp.BaudRate = 9600
 
