@@ -236,7 +236,9 @@ Public Class dlgCWiz
         ' Timer1 ticks on the UI thread, so DoEvents in this loop is what lets Timer1_Tick set
         ' TimeOut and end the wait.
         While (TimeOut = False)
-            sIn = sIn & sp.ReadExisting()
+            ' Under Mono, ReadExisting with nothing waiting blocks until a byte arrives, so a silent
+            ' port would never time out. Only what is there is read, as in get_sp_response.
+            If sp.BytesToRead > 0 Then sIn = sIn & sp.ReadExisting()
 
             If InStr(sIn, "UWTC") Then
                 ConnectorType = 1
