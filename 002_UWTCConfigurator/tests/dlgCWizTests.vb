@@ -73,8 +73,7 @@ Public Class dlgCWizTests
 
     <Fact>
     Public Sub Wizard_WalksNextAndBackOverTheFirstSteps()
-        Using wiz As New dlgCWiz
-            wiz.Show()
+        Using wiz As dlgCWiz = OpenAt(0)
             Assert.Equal("Welcome to the Universal Wireless Thermocouple Connector (UWTC) Configuration Wizard", wiz.lblTitle.Text)
             Assert.False(wiz.btnBack.Enabled)
             Assert.True(wiz.btnNext.Enabled)

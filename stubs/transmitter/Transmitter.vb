@@ -42,7 +42,8 @@ Module Transmitter
     End Sub
 
     Private Sub Take(ByVal command As String)
-        Dim words() As String = command.Trim().Split(" "c)
+        command = command.Trim()
+        Dim words() As String = command.Split(" "c)
         Dim arg As String = If(words.Length > 1, words(1), "")
         Dim answer As String = Nothing
 
@@ -77,7 +78,7 @@ Module Transmitter
             Case "rtdtype"
                 If kind <> "UWRTD" OrElse (arg <> "0" AndAlso arg <> "1") Then Return
                 rtdType = CInt(arg)
-                answer = "RTD = " & If(rtdType = 0, "385", "392")
+                answer = "RTD = " & Alpha()
             Case "wire"
                 If kind <> "UWRTD" OrElse (arg <> "2" AndAlso arg <> "3") Then Return
                 wire = CInt(arg)
@@ -94,8 +95,13 @@ Module Transmitter
             Console.Out.Flush()
         End If
         Console.Error.WriteLine("{0} -> {1}, {2}, address {3} ({4}), sleep {5}, {6}, tctype {7}, rtdtype {8} ({9}), wire {10}, interval {11}",
-            command.Trim(), kind, If(commandMode, "command mode", "data mode"), address, Hex(address), sleepMode,
-            If(written, "written", "not written"), tcType, rtdType, If(rtdType = 0, "385", "392"), wire, interval)
+            command, kind, If(commandMode, "command mode", "data mode"), address, Hex(address), sleepMode,
+            If(written, "written", "not written"), tcType, rtdType, Alpha(), wire, interval)
     End Sub
+
+    ' The RTD alpha digits that rtdtype 0 and 1 stand for.
+    Private Function Alpha() As String
+        Return If(rtdType = 0, "385", "392")
+    End Function
 
 End Module
