@@ -114,7 +114,7 @@ Public Class TC_Control
                     Me.lblTCType.ForeColor = Color.White
                 Else
                     Me.lblTCType.BackColor = Color.White
-                    Me.lblTCType.ForeColor = Color.Black
+                    Me.lblTCType.ForeColor = Color.Red
                 End If
             Case "E"
                 Me.lblTCType.BackColor = Color.MediumVioletRed
@@ -244,7 +244,7 @@ Public Class TC_Control
                 Case 9999
                     'show row of dashes for open/shorted sensor
                     Me.lblProcess.Text = "- - - - - -"
-                    Me.OpenSensor = False
+                    Me.OpenSensor = True
                 Case Else
                     'don't update display but retain last temp value (allows error display reporting 8-9000)
             End Select

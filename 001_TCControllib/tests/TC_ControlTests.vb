@@ -67,10 +67,12 @@ Public Class TC_ControlTests
         Assert.Equal("212 °F", tc.lblProcess.Text)
         tc.ProcessDegF = 9999
         Assert.Equal("- - - - - -", tc.lblProcess.Text)
+        Assert.True(tc.OpenSensor)
         tc.ProcessDegF = 9500
         Assert.Equal("- - - - - -", tc.lblProcess.Text)
         tc.ProcessDegF = 100
         Assert.Equal("100 °F", tc.lblProcess.Text)
+        Assert.False(tc.OpenSensor)
     End Sub
 
     <Fact>

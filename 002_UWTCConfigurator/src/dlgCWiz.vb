@@ -11,6 +11,11 @@ Public Class dlgCWiz
         Me.Close()
     End Sub
 
+    ' Cancel, Finish and the close box all end here; the port that step 3 left open is released.
+    Private Sub dlgCWiz_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        sp.Close()
+    End Sub
+
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
         ' Disabled so a second click cannot start a step while one is running. ShowStep enables it
         ' again.

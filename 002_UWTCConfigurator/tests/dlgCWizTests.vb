@@ -50,9 +50,15 @@ Public Class dlgCWizTests
         Return wiz
     End Function
 
+    ' Whether the wizard still holds its serial port open.
+    Private Shared Function HoldsPort(ByVal wiz As dlgCWiz) As Boolean
+        Dim sp As Ports.SerialPort = GetType(dlgCWiz).GetField("sp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(wiz)
+        Return sp.IsOpen
+    End Function
+
     ' Walks to step 5 against a stand-in of the given kind with address 300 and the options that
-    ' choose sets, checks that the wizard reports success and that Finish closes it, and returns
-    ' the commands that the stand-in took.
+    ' choose sets, checks that the wizard reports success and that Finish closes it and its port,
+    ' and returns the commands that the stand-in took.
     Private Shared Function Configure(ByVal kind As String, ByVal choose As Action(Of dlgCWiz)) As String()
         Dim standIn As New StandIn(kind)
         Using standIn
@@ -67,6 +73,7 @@ Public Class dlgCWizTests
             Assert.False(wiz.btnCancel.Enabled)
             wiz.btnNext.PerformClick()
             Assert.True(wiz.IsDisposed)
+            Assert.False(HoldsPort(wiz))
         End Using
         Return standIn.Taken.Select(Function(line) line.Substring(0, line.IndexOf(" -> "))).ToArray()
     End Function
@@ -108,6 +115,10 @@ Public Class dlgCWizTests
             Assert.Equal("Link to transmitter successfully established.  Click Next to continue.", wiz.lblDescription.Text)
             Assert.True(wiz.btnNext.Enabled)
             Assert.True(wiz.btnBack.Enabled)
+
+            Assert.True(HoldsPort(wiz))
+            wiz.btnCancel.PerformClick()
+            Assert.False(HoldsPort(wiz))
         End Using
     End Sub
 
