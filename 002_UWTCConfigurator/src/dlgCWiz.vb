@@ -50,7 +50,7 @@ Public Class dlgCWiz
     ''' Port settings must be in place before FindPSoC opens any port. 9600 baud, 8 data bits, no
     ''' parity and one stop bit are used for every probe.
     ''' </summary>
-    Private Sub Dialog1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgCWiz_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Initialize Form
         Me.Show()
 
