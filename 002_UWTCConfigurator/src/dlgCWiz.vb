@@ -179,7 +179,7 @@ Public Class dlgCWiz
                     btnNext.Enabled = True
                     btnCancel.Enabled = False
                     lblContinue.Text = "Click Finish to end."
-                    lblDescription.Text = "Transmitter successfully configured.  Disconnect the USB Cable from the Transmitter, then click Finish to end." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "NOTE:  You must connect the USB cable to the UWTC Receiver before running the TC Central program."
+                    lblDescription.Text = "Transmitter successfully configured.  Disconnect the USB Cable from the Transmitter, then click Finish to end." & vbCrLf & vbCrLf & "NOTE:  You must connect the USB cable to the UWTC Receiver before running the TC Central program."
                 Else
                     btnNext.Enabled = False
                     lblDescription.Text = "Unable configure transmitter.  Check cable connections, then press the Back button."
@@ -371,7 +371,7 @@ Public Class dlgCWiz
 
         If bGotoNext Then
             ProgressBar1.Value = 22
-            sp.Write("ATRE" & Chr(13))
+            sp.Write("ATRE" & vbCr)
             sIn = get_sp_response(50)
 
             If InStr(sIn, "OK") = 0 Then
@@ -383,7 +383,7 @@ Public Class dlgCWiz
             ProgressBar1.Value = 33
             ' The address is sent in hex: 300 goes as "ATMY 12C". The 1 to 65535 range of
             ' updnAddress fits in four hex digits.
-            sp.Write("ATMY " & Hex(updnAddress.Value) & Chr(13))
+            sp.Write("ATMY " & Hex(updnAddress.Value) & vbCr)
             sIn = get_sp_response(50)
             If InStr(sIn, "OK") = 0 Then
                 bGotoNext = False
@@ -392,7 +392,7 @@ Public Class dlgCWiz
 
         If bGotoNext Then
             ProgressBar1.Value = 44
-            sp.Write("ATSM 1" & Chr(13))
+            sp.Write("ATSM 1" & vbCr)
             sIn = get_sp_response(50)
             If InStr(sIn, "OK") = 0 Then
                 bGotoNext = False
@@ -402,7 +402,7 @@ Public Class dlgCWiz
         If bGotoNext Then
             ProgressBar1.Value = 56
             ' Saving settings takes longer to acknowledge, hence 2000 ms.
-            sp.Write("ATWR" & Chr(13))
+            sp.Write("ATWR" & vbCr)
             sIn = get_sp_response(2000)
             If InStr(sIn, "OK") = 0 Then
                 bGotoNext = False
@@ -432,7 +432,7 @@ Public Class dlgCWiz
 
                 Case 1, 2
 
-                    sp.Write("tctype " & cboTC.Text & Chr(13))
+                    sp.Write("tctype " & cboTC.Text & vbCr)
                     sIn = get_sp_response(500)
                     If InStr(sIn, "TC = " & cboTC.Text) = 0 Then
                         bGotoNext = False
@@ -450,7 +450,7 @@ Public Class dlgCWiz
                     End If
 
 
-                    sp.Write("rtdtype " & sT & Chr(13))
+                    sp.Write("rtdtype " & sT & vbCr)
                     sIn = get_sp_response(500)
                     If InStr(sIn, "RTD = " & sType) = 0 Then
                         bGotoNext = False
@@ -471,7 +471,7 @@ Public Class dlgCWiz
                         sWire = "3"
                     End If
 
-                    sp.Write("wire " & sWire & Chr(13))
+                    sp.Write("wire " & sWire & vbCr)
                     sIn = get_sp_response(500)
                     If InStr(sIn, "WIRE = " & sWire) = 0 Then
                         bGotoNext = False
@@ -483,7 +483,7 @@ Public Class dlgCWiz
 
         If bGotoNext Then
             ProgressBar1.Value = 100
-            sp.Write("interval " & cboSR.Text & Chr(13))
+            sp.Write("interval " & cboSR.Text & vbCr)
             sIn = get_sp_response(800)
             ' Val then Format turns "5" into "5", so the expected reply is "I = 5".
             If InStr(sIn, "I = " & Format(Val(cboSR.Text), "")) = 0 Then
@@ -492,7 +492,7 @@ Public Class dlgCWiz
         End If
 
         ' Sent whether or not the steps above succeeded.
-        sp.Write("---" & Chr(13))
+        sp.Write("---" & vbCr)
         ProgressBar1.Visible = False
 
         result = bGotoNext
