@@ -272,7 +272,6 @@ Public Class dlgCWiz
     ''' Callers check the text themselves, because some commands answer without "OK".
     ''' </summary>
     Private Function get_sp_response(ByVal wait As Integer) As String
-        Dim result As String = ""
         Dim sIn As String = ""
 
         sp.ReadTimeout = 5000
@@ -297,9 +296,7 @@ Public Class dlgCWiz
         End While
         Timer1.Enabled = False
 
-        result = sIn
-
-        Return result
+        Return sIn
     End Function
 
     ''' <summary>
@@ -351,7 +348,6 @@ Public Class dlgCWiz
     Private Function SendSettings() As Boolean
         Dim sIn As String
         Dim bGotoNext As Boolean
-        Dim result As Boolean : result = False
         Dim sType As String
         Dim sT As String
         Dim sWire As String
@@ -495,9 +491,7 @@ Public Class dlgCWiz
         sp.Write("---" & vbCr)
         ProgressBar1.Visible = False
 
-        result = bGotoNext
-
-        Return result
+        Return bGotoNext
 
     End Function
 
