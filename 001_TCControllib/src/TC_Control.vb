@@ -278,16 +278,16 @@ Public Class TC_Control
                 'Tdp = (b * lambda(RH, T) / (a - lambda(RH, T)))
                 'Where: a = 17.62 at temps >= 0°C   b = 243.12 at temps >= 0°C
                 'lambda(RH, T) = (log10(RH) - 2) / 0.4343 + (17.62 * T) / (243.12 + T)
-                Dim dblAmb As Single = (Me.intAmbDegF - 32) / 1.8
-                Dim dblLambda As Single
+                Dim sngAmb As Single = (Me.intAmbDegF - 32) / 1.8
+                Dim sngLambda As Single
                 ' For 50 %RH at 77 °F (25 °C): (1.699 - 2) / 0.4343 = -0.693, plus 17.62 * 25 /
                 ' 268.12 = 1.643, giving about 0.950.
-                dblLambda = ((Math.Log10(Me.intProcessDegF) - 2) / 0.4343) + (17.62 * dblAmb) / (243.12 + dblAmb)
-                Dim dblDPC As Single
+                sngLambda = ((Math.Log10(Me.intProcessDegF) - 2) / 0.4343) + (17.62 * sngAmb) / (243.12 + sngAmb)
+                Dim sngDPC As Single
                 ' 243.12 * 0.950 / (17.62 - 0.950) is about 13.9 °C, which the next line rounds to
                 ' 57 °F.
-                dblDPC = 243.12 * dblLambda / (17.62 - dblLambda)
-                Me.intDPF = CInt(dblDPC * 9.0! / 5.0! + 32) 'round to integer °F value
+                sngDPC = 243.12 * sngLambda / (17.62 - sngLambda)
+                Me.intDPF = CInt(sngDPC * 9.0! / 5.0! + 32) 'round to integer °F value
 
                 If Me.strCF = "F" Then
                     Me.lblDP.Text = Format(Me.intDPF, "###0") & " °" & Me.strCF
